@@ -53,10 +53,11 @@ Public Class Form1
         Dim CurrentDatesString As String() = CurrentDate.Split(New Char() {"-"c})
         ' DateString gives "MM-dd-yyyy", so index 1 is the day, 0 the month and 2 the year; each
         ' of the three switches gets "dd:MM:yyyy".
-        Dim ToolCommand As String = My.Application.Info.DirectoryPath & "\smarttimestamp.exe " & """" & Label1.Text & """" & " *.DAT " & "/md-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2) & " /cd-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2) & " /ad-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2)
+        ' A backslash that ends the folder, as in a drive root, is doubled so it does not escape the closing quote.
+        Dim ToolCommand As String = My.Application.Info.DirectoryPath & "\smarttimestamp.exe " & """" & Label1.Text & If(Label1.Text.EndsWith("\"), "\", "") & """" & " *.DAT " & "/md-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2) & " /cd-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2) & " /ad-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2)
         ' Waiting for the hidden tool to exit ensures the second listing shows the changed dates.
         Shell(ToolCommand, AppWinStyle.Hide, True)
-        If Not ListDatFiles2(My.Settings.MyLastSelectedFolder) Then
+        If Not ListDatFiles2(Label1.Text) Then
             MessageBox.Show("Unable to list the files in the selected folder")
         End If
     End Sub
@@ -83,7 +84,7 @@ Public Class Form1
 
     Private Function ListDatFiles2(ByVal Folder As String) As Boolean
         Try
-            Dim DirInfo As New System.IO.DirectoryInfo(My.Settings.MyLastSelectedFolder)
+            Dim DirInfo As New System.IO.DirectoryInfo(Folder)
             Dim Files() As System.IO.FileInfo = DirInfo.GetFiles("*.dat")
             ' Only the after-repair list is cleared, which keeps the earlier list beside it for
             ' comparison.
