@@ -49,12 +49,11 @@ Public Class Form1
     End Function
 
     Private Sub btnRepairFiles_Click(sender As Object, e As EventArgs) Handles btnRepairFiles.Click
-        Dim CurrentDate As String = DateString
-        Dim CurrentDatesString As String() = CurrentDate.Split(New Char() {"-"c})
+        Dim CurrentDateParts As String() = DateString.Split(New Char() {"-"c})
         ' DateString gives "MM-dd-yyyy", so index 1 is the day, 0 the month and 2 the year; each
         ' of the three switches gets "dd:MM:yyyy".
         ' A backslash that ends the folder, as in a drive root, is doubled so it does not escape the closing quote.
-        Dim ToolCommand As String = My.Application.Info.DirectoryPath & "\smarttimestamp.exe " & """" & Label1.Text & If(Label1.Text.EndsWith("\"), "\", "") & """" & " *.DAT " & "/md-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2) & " /cd-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2) & " /ad-" & CurrentDatesString(1) & ":" & CurrentDatesString(0) & ":" & CurrentDatesString(2)
+        Dim ToolCommand As String = My.Application.Info.DirectoryPath & "\smarttimestamp.exe " & """" & Label1.Text & If(Label1.Text.EndsWith("\"), "\", "") & """" & " *.DAT " & "/md-" & CurrentDateParts(1) & ":" & CurrentDateParts(0) & ":" & CurrentDateParts(2) & " /cd-" & CurrentDateParts(1) & ":" & CurrentDateParts(0) & ":" & CurrentDateParts(2) & " /ad-" & CurrentDateParts(1) & ":" & CurrentDateParts(0) & ":" & CurrentDateParts(2)
         ' Waiting for the hidden tool to exit ensures the second listing shows the changed dates.
         Shell(ToolCommand, AppWinStyle.Hide, True)
         If Not ListDatFiles2(Label1.Text) Then
